@@ -458,8 +458,8 @@ Partial Public Class Form1
         Individualization = "2.2"
         Me.CourseID = DRMID
         SeedName = SeedName
-        CreateDate = DateTime.Now
-        UpdateDate = DateTime.Now
+        CreateDate = Date.Now
+        UpdateDate = Date.Now
 
     End Sub
 #End Region
