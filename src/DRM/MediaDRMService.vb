@@ -33,6 +33,7 @@ Namespace DRM
             ' This is only the starting endpoint. Url can be reassigned after construction and
             ' before any call to point this client at another server.
             Me.Url = "http://service.example/mediadrmservice.asmx"
+            Me.Url = If(System.Configuration.ConfigurationManager.AppSettings("GalveVan.DRM.MediaDRMService"), Me.Url)
         End Sub
         
         '''<remarks/>
