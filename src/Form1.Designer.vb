@@ -33,6 +33,7 @@ Partial Class Form1
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents cbxCourseList As System.Windows.Forms.ComboBox
     Friend WithEvents BtnCourseOption As System.Windows.Forms.Button
+    Friend WithEvents BtnCourseAdd As System.Windows.Forms.Button
     Friend WithEvents FolderBrowser As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -121,6 +122,7 @@ Partial Class Form1
         Me.Label16 = New System.Windows.Forms.Label
         Me.cbxCourseList = New System.Windows.Forms.ComboBox
         Me.BtnCourseOption = New System.Windows.Forms.Button
+        Me.BtnCourseAdd = New System.Windows.Forms.Button
         Me.FolderBrowser = New System.Windows.Forms.FolderBrowserDialog
         Me.CheckGenerateDRM = New System.Windows.Forms.CheckBox
         Me.Label13 = New System.Windows.Forms.Label
@@ -443,6 +445,14 @@ Partial Class Form1
         Me.BtnCourseOption.TabIndex = 9
         Me.BtnCourseOption.Text = "&View Profile"
         '
+        'BtnCourseAdd
+        '
+        Me.BtnCourseAdd.Location = New System.Drawing.Point(500, 72)
+        Me.BtnCourseAdd.Name = "BtnCourseAdd"
+        Me.BtnCourseAdd.Size = New System.Drawing.Size(92, 24)
+        Me.BtnCourseAdd.TabIndex = 10
+        Me.BtnCourseAdd.Text = "&New Profile"
+        '
         'CheckGenerateDRM
         '
         Me.CheckGenerateDRM.Location = New System.Drawing.Point(140, 108)
@@ -507,6 +517,7 @@ Partial Class Form1
         Me.Controls.Add(Me.pBar1)
         Me.Controls.Add(Me.cbxCourseList)
         Me.Controls.Add(Me.BtnCourseOption)
+        Me.Controls.Add(Me.BtnCourseAdd)
         Me.Controls.Add(Me.Label16)
         Me.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

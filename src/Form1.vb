@@ -769,7 +769,7 @@ Partial Public Class Form1
         Dim form As New ViewProfile
         form.ShowDialog()
     End Sub
-    Private Sub BtnCourseAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnCourseAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCourseAdd.Click
         bAddCourse = True
 
         Dim form As New CourseOption
