@@ -58,7 +58,7 @@ Public Class MediaDRMService
         If seed Is Nothing Then Return Nothing
         Dim details As New SeedDetails
         For Each field As Reflection.FieldInfo In GetType(SeedDetails).GetFields()
-            field.SetValue(details, seed(field.Name))
+            If Not IsDBNull(seed(field.Name)) Then field.SetValue(details, seed(field.Name))
         Next
         Return details
     End Function
@@ -84,6 +84,7 @@ Public Class MediaDRMService
         row("IsFileDRM") = (SignedPubKey = "FileDRMNull").ToString().ToLower()
         seeds.Rows.Add(row)
         Store(row, Seed, seedName, keyID, rightID, privateKey, SignedPubKey, PublicKey, PublicKey7, Individualization)
+        If Find("Rights", "RightsID", rightID).Exists(Function(right) right("AdminID") = AdminID) Then SeedRightsAdd(row("SeedID"), rightID, AdminID)
         Return row("SeedID")
     End Function
 
