@@ -178,6 +178,11 @@ Public Module Program
         Return table.Rows.Cast(Of DataRow)().Select(Function(row) CStr(row(column))).ToArray()
     End Function
 
+    ' The texts that a list box or combo box shows for these of its items.
+    Public Function ItemTexts(ByVal box As ListControl, ByVal items As IEnumerable) As String()
+        Return items.Cast(Of Object)().Select(Function(item) box.GetItemText(item)).ToArray()
+    End Function
+
     ' The ID of the administrator's file DRM profile with that name.
     Public Function ProfileID(ByVal admin As String, ByVal name As String) As String
         Return Server.GetCourseListFileDRM(admin).b.Rows.Cast(Of DataRow)().Single(Function(row) row("SeedName") = name)("SeedID")

@@ -112,7 +112,7 @@ Public Class JobTests
         Dim ticked() As String = Nothing
         Using answers As New Dialogs(Sub(dialog As Form)
                                          Dim box As CheckedListBox = CType(dialog, SetRights).ChkRights
-                                         ticked = box.CheckedItems.Cast(Of Object)().Select(Function(item) box.GetItemText(item)).ToArray()
+                                         ticked = ItemTexts(box, box.CheckedItems)
                                          dialog.Close()
                                      End Sub)
             main.btnSetRights.PerformClick()
@@ -142,7 +142,7 @@ Public Class JobTests
             main.BtnCourseOption.PerformClick()
         End Using
         Assert.Equal({"1", "Training Video", "2.2", Server.GetSeedDetails(1, "1").KeyID}, {shown.txtSeedID.Text, shown.txtSeedName.Text, shown.txtSecurity.Text, shown.txtKeyID.Text})
-        Assert.Equal({"Play on PC, no limit", "Play 10 times"}, shown.ListRights.Items.Cast(Of Object)().Select(Function(item) shown.ListRights.GetItemText(item)))
+        Assert.Equal({"Play on PC, no limit", "Play 10 times"}, ItemTexts(shown.ListRights, shown.ListRights.Items))
         Assert.Equal(2, shown.ListRights.SelectedItems.Count)
         main.Hide()
     End Sub
@@ -154,7 +154,7 @@ Public Class JobTests
         Dim rights() As String = Nothing
         Using answers As New Dialogs(Sub(dialog As Form)
                                          Dim options As CourseOption = CType(dialog, CourseOption)
-                                         rights = options.ComboBox1.Items.Cast(Of Object)().Select(Function(item) options.ComboBox1.GetItemText(item)).ToArray()
+                                         rights = ItemTexts(options.ComboBox1, options.ComboBox1.Items)
                                          options.txtSeedName.Text = name
                                          options.ComboBox1.SelectedIndex = 2
                                          options.btnSave.PerformClick()
@@ -166,7 +166,7 @@ Public Class JobTests
             Assert.Equal(count, main.cbxCourseList.Items.Count)
         End Using
         Assert.Equal({"Play on PC, no limit", "Play 10 times", "Burn to CD"}, rights)
-        Assert.Contains(name, main.cbxCourseList.Items.Cast(Of Object)().Select(Function(item) main.cbxCourseList.GetItemText(item)))
+        Assert.Contains(name, ItemTexts(main.cbxCourseList, main.cbxCourseList.Items))
         Dim profile As DRM.SeedDetails = Server.GetSeedDetails(ProfileID("1", name), "1")
         Assert.Equal({"3", "2.2", "FileDRMNull"}, {profile.RightID, profile.Individualization, profile.SignedPubKey})
         Assert.NotEqual(Server.GetSeedDetails(1, "1").Seed, profile.Seed)
