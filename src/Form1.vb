@@ -70,13 +70,13 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
-            ' If the connection fails here, a message is shown. BindToComboBox then calls
-            ' LinkAgain again outside this Try, so a second failure is not caught in this handler.
+            ' If the connection fails here or in BindToComboBox, a message is shown and the
+            ' profile list stays empty.
             LinkAgain()
+            BindToComboBox()
         Catch eLink As System.Net.WebException
             MsgBox("Unable to connect drmservice.example Server! Please make sure you can connect to Internet! Please try to restart IxriNor Packager!")
         End Try
-        BindToComboBox()
 
         AddControlToStatusBar(StatusBar1, 1, Me.pBar1) '添加自定义控件到状态栏
 
@@ -144,23 +144,24 @@ Partial Public Class Form1
         ' cbxCourseList. Its seed and key ID are the same for every row, so all files in the batch
         ' get the same content key.
         Dim drmID As String
-        LinkAgain()
         If CheckGenerateDRM.Checked = False Then
-            CourseSeed = cbxCourseList.SelectedValue
-
-            ' One service call fetches the profile. If SelectedValue is Nothing because the list
-            ' is empty, the service receives Nothing.
-            Dim dt As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
-            drmID = dt.RightID
             Try
+                LinkAgain()
+                CourseSeed = cbxCourseList.SelectedValue
+
+                ' One service call fetches the profile. If SelectedValue is Nothing because the list
+                ' is empty, the service receives Nothing.
+                Dim dt As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
+                drmID = dt.RightID
                 ' has_P starts at 0, so the first click always scans. After the user answers Yes
                 ' below, it stays -1 for the rest of the session and later clicks skip the scan.
                 If has_P <> -1 Then
 
-                    ' Each pass overwrites has_P, so only the last row's file name decides whether
-                    ' the prompt below appears.
+                    ' The scan stops at the first row whose file name holds "_P", so any such row
+                    ' brings up the prompt below.
                     For j As Integer = 0 To ListView1.Items.Count - 1
                         has_P = ListView1.Items(j).SubItems(0).Text.IndexOf("_P")
+                        If has_P <> -1 Then Exit For
                     Next
                 End If
                 If has_P = -1 Then
@@ -222,8 +223,8 @@ Partial Public Class Form1
                         Catch e2 As COMException
                             ErrorOccur = True
 
-                            ' Two COM error codes are reported on the row and the loop goes on to
-                            ' the next file.
+                            ' Two COM error codes are reported on the row with their own text, any
+                            ' other with its message, and the loop goes on to the next file.
                             If e2.ErrorCode = -1073469170 Then
                                 ListView1.Items(i).SubItems(4).Text = "Failed. Error: This file has encrypted already."
 
@@ -233,7 +234,7 @@ Partial Public Class Form1
 
                                 Continue For
                             Else
-                                End
+                                ListView1.Items(i).SubItems(4).Text = "Failed. Error: " & e2.Message
 
                             End If
 
@@ -266,14 +267,18 @@ Partial Public Class Form1
                     End If
                 End If
             Catch e2 As COMException
-                Exit Sub
+                MsgBox("We apologize this program meet unexpected error. Please visit http://www.drmservice.example to contact us. " & e2.Message, , "Notice:")
             Catch ex As WebException
                 MsgBox("Please connect to Internet!", , "Notice:")
             Catch ex As Exception
                 MsgBox("We apologize this program meet unexpected error. Please visit http://www.drmservice.example to contact us. " & ex.Message, , "Notice:")
+            Finally
+                btnPackage.Enabled = True
+                Me.Cursor = System.Windows.Forms.Cursors.Default
             End Try
         Else
             Try
+                LinkAgain()
                 ' PublicChkRights is filled only after the Set Rights dialog has been opened, so
                 ' it is Nothing until then.
                 If SetRights.PublicChkRights Is Nothing Then
@@ -290,6 +295,7 @@ Partial Public Class Form1
 
                     For j As Integer = 0 To ListView1.Items.Count - 1
                         has_P = ListView1.Items(j).SubItems(0).Text.IndexOf("_P")
+                        If has_P <> -1 Then Exit For
                     Next
                 End If
                 If has_P = -1 Then
@@ -385,7 +391,7 @@ Partial Public Class Form1
                                 ListView1.Items(i).SubItems(4).Text = "Failed. Error: This file is damaged. Please repair the file first.You can try to use Video Fix to repair the file."
                                 Continue For
                             Else
-                                End
+                                ListView1.Items(i).SubItems(4).Text = "Failed. Error: " & e2.Message
                             End If
 
                         End Try
@@ -434,6 +440,9 @@ Partial Public Class Form1
 
                 MsgBox("Unexpected Error:" & ex.Message & ",Please visit http://www.packagervendor.example to contact us.", , "Notice:")
                 Exit Sub
+            Finally
+                btnPackage.Enabled = True
+                Me.Cursor = System.Windows.Forms.Cursors.Default
             End Try
         End If
 
@@ -457,7 +466,7 @@ Partial Public Class Form1
         PublicKey7 = KeyID
         Individualization = "2.2"
         Me.CourseID = DRMID
-        SeedName = SeedName
+        Me.SeedName = SeedName
         CreateDate = Date.Now
         UpdateDate = Date.Now
 
@@ -752,7 +761,7 @@ Partial Public Class Form1
         Dim i As Integer
         If ListView1.Focus = True And ListView1.SelectedItems.Count > 0 Then
             i = ListView1.FocusedItem.Index
-            If i > 0 Then
+            If i >= 0 Then
                 StrInput(i) = txtInput.Text
             End If
         End If

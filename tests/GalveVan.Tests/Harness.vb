@@ -11,14 +11,25 @@ End Class
 ' The DRM service stand-in (stubs/MediaDRMService), started on the port of the program's setting.
 Public Class Service
     Implements IDisposable
-    Private ReadOnly Host As Process
+    Private Host As Process
 
     Public Sub New()
-        Dim start As New ProcessStartInfo("mono", Path.Combine(Root, "stubs", "MediaDRMService", "bin", "MediaDRMService.exe") & " " & New Uri(New DRM.MediaDRMService().Url).Port)
-        start.UseShellExecute = False
-        start.RedirectStandardOutput = True
-        Host = Process.Start(start)
+        Start()
+    End Sub
+
+    ' Starts the stand-in with the data it ships with.
+    Public Sub Start()
+        Dim command As New ProcessStartInfo("mono", Path.Combine(Root, "stubs", "MediaDRMService", "bin", "MediaDRMService.exe") & " " & New Uri(New DRM.MediaDRMService().Url).Port)
+        command.UseShellExecute = False
+        command.RedirectStandardOutput = True
+        Host = Process.Start(command)
         If Host.StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException("The stand-in did not start: is its port taken?")
+    End Sub
+
+    ' Stops the stand-in, so that the service can't be reached.
+    Public Sub [Stop]()
+        Host.Kill()
+        Host.WaitForExit()
     End Sub
 
     Public Shared ReadOnly Property Root() As String

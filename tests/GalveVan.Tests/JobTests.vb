@@ -3,6 +3,11 @@ Imports System.Reflection
 ' One test a job of Form1 and its dialogs, through the forms as the program joins them.
 <Collection("Program")> _
 Public Class JobTests
+    Private ReadOnly Host As Service
+
+    Public Sub New(ByVal host As Service)
+        Me.Host = host
+    End Sub
 
     <Fact()> _
     Public Sub AddFilesListsEachFileWithItsOutput()
@@ -100,6 +105,26 @@ Public Class JobTests
         Assert.Equal(profile.KeyID, data.Element("KID").Value)
         Assert.Equal("http://www.drmservice.example/licensepreparing.aspx?sid=1&aid=" & Server.GetAdminGUID(1), data.Element("LAINFO").Value)
         Assert.True(File.Exists(Path.Combine(folder, "b_P.asf")))
+
+        ' A file gone from the disk stops the batch with a message in either mode, and Encrypt can be clicked again.
+        Dim gone As String = Media(folder, "c.wmv")
+        AddFiles(main, gone)
+        File.Delete(gone)
+        For Each message As String In {"We apologize this program meet unexpected error.", "Unexpected Error:"}
+            If message = "Unexpected Error:" Then SetRightsTo(main, "Burn to CD")
+            Assert.StartsWith(message, Encrypt(main).Single())
+            Assert.True(main.btnPackage.Enabled)
+            Assert.Equal(Cursors.Default, main.Cursor)
+        Next
+        ' A service that can't be reached is reported in either mode too.
+        Host.Stop()
+        Try
+            Assert.Equal({"Please connect to Internet!"}, Encrypt(main))
+            main.CheckGenerateDRM.Checked = False
+            Assert.Equal({"Please connect to Internet!"}, Encrypt(main))
+        Finally
+            Host.Start()
+        End Try
         main.Hide()
     End Sub
 

@@ -3,6 +3,8 @@
 <Collection("Program")> _
 Public Class RuleTests
     Private Const Finished As String = "Encrypted finished! Please check Status for details."
+    Private Const Prompt As String = "You may want encrypt files are alreadly protected. This may cause error. Do you want continue?"
+    Private Const GeneratePrompt As String = "Maybe you are encrypting the files already protected by Calvefen DRM, it will cause error, will you go on? "
 
     <Fact()> _
     Public Sub OutputPathTakesPBeforeTheLastDotAndNoSeparatorAfterARoot()
@@ -26,10 +28,9 @@ Public Class RuleTests
         Dim folder As String = NewFolder()
         Dim marked As String = Media(folder, "x_P.wmv")
         AddFiles(main, Media(folder, "y.wmv"), marked)
-        Dim prompt As String = "You may want encrypt files are alreadly protected. This may cause error. Do you want continue?"
-        Assert.Equal({prompt}, Encrypt(main, DialogResult.No))
+        Assert.Equal({Prompt}, Encrypt(main, DialogResult.No))
         Assert.Equal({"not protected", "not protected"}, Statuses(main))
-        Assert.Equal({prompt, Finished}, Encrypt(main, DialogResult.Yes, DialogResult.OK))
+        Assert.Equal({Prompt, Finished}, Encrypt(main, DialogResult.Yes, DialogResult.OK))
         Assert.Equal({"Successful!", "Successful!"}, Statuses(main))
         Assert.Equal({Finished}, Encrypt(main))
         main.Hide()
@@ -37,7 +38,7 @@ Public Class RuleTests
         main = LogIn("demo", "demo123")
         SetRightsTo(main, "Burn to CD")
         AddFiles(main, marked)
-        Assert.Equal({"Maybe you are encrypting the files already protected by Calvefen DRM, it will cause error, will you go on? "}, Encrypt(main, DialogResult.No))
+        Assert.Equal({GeneratePrompt}, Encrypt(main, DialogResult.No))
         Assert.Equal({"not protected"}, Statuses(main))
         main.Hide()
     End Sub
@@ -77,7 +78,8 @@ Public Class RuleTests
             main = LogIn("demo", "demo123")
             If damaged = "Video Fix" Then SetRightsTo(main, "Burn to CD")
             AddFiles(main, files)
-            Assert.Equal({"Encrypted finished, but error occurred. Please check Status for details."}, Encrypt(main))
+            ' The first row's "_P" asks first.
+            Assert.Equal({If(damaged = "Video Fix", GeneratePrompt, Prompt), "Encrypted finished, but error occurred. Please check Status for details."}, Encrypt(main, DialogResult.Yes, DialogResult.OK))
             Assert.Equal({"Failed. Error: This file has encrypted already.", "Failed. Error: This file is damaged. Please repair the file first.You can try to use " & damaged & " to repair the file.", "Successful!"}, Statuses(main))
             Assert.Equal("Encrypt finished! but error occurred.", main.StatusBarPanel1.Text)
             main.Hide()
