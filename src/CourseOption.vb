@@ -96,6 +96,9 @@ Public Class CourseOption
     End Sub
     Sub GenKeyAndCreateProfile()
         RMKeys = New WMRMOBJSLib.WMRMKeys
+        Encoder = New WMEncoderLib.WMEncoder
+        DRM = Encoder.EncoderDRMContentAuthor
+        DRMProColl = DRM.DRMProfileCollection
         Dim ProfileID As String
 
         Dim sPrivKeyTtlHdr As String = "PRIVATE_KEY_HEADER_PLACEHOLDER"
@@ -190,7 +193,10 @@ Public Class CourseOption
                 RightID = seedDetails.RightID
                 chkLive.Enabled = False
             Catch ex As Exception
+                ' The seed was not read, so the dialog closes rather than save empty fields over it.
                 MsgBox(ex.Message + "连接已经超时,请重新连接")
+                Me.Close()
+                Exit Sub
             End Try
         Else
 
