@@ -139,8 +139,8 @@ Public Class CourseOption
         ' overwrites them.
         combo1 = ComboBox1
 
-        Dim hq As New GalveVan.DRM.MediaDRMService()
-        ComboGroups.DataSource = hq.GetGroupsList(frmLogin.adminID).Tables("GroupsList").DefaultView()
+        Dim service As New GalveVan.DRM.MediaDRMService()
+        ComboGroups.DataSource = service.GetGroupsList(frmLogin.adminID).Tables("GroupsList").DefaultView()
         ComboGroups.DisplayMember = "GroupName"
         ComboGroups.ValueMember = "GroupID"
         ComboGroups.SelectedIndex = 0
@@ -218,8 +218,8 @@ Public Class CourseOption
 
         Caldelix = Nothing
         Caldelix = New GalveVan.DRM.MediaDRMService()
-        Dim trr As New DRM2()
-        trr.Login()
+        Dim adminLogin As New DRM2()
+        adminLogin.Login()
 
     End Sub
 

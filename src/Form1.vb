@@ -789,8 +789,8 @@ Partial Public Class Form1
         ' service calls so caldelix is never Nothing.
         caldelix = Nothing
         caldelix = New DRM.MediaDRMService
-        Dim de As New DRM2
-        de.Login()
+        Dim adminLogin As New DRM2
+        adminLogin.Login()
 
     End Sub
 #End Region

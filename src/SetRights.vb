@@ -43,8 +43,8 @@ Public Class SetRights
     Public Sub LinkAgain()
         Caldelix = Nothing
         Caldelix = New DRM.MediaDRMService
-        Dim middle As New DRM2
-        middle.Login()
+        Dim adminLogin As New DRM2
+        adminLogin.Login()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -47,7 +47,7 @@ Public Class ViewProfile
     Public Sub LinkAgain()
         Caldelix = Nothing
         Caldelix = New DRM.MediaDRMService
-        Dim middle As New DRM2
-        middle.Login()
+        Dim adminLogin As New DRM2
+        adminLogin.Login()
     End Sub
 End Class
