@@ -151,8 +151,8 @@ Partial Public Class Form1
 
                 ' One service call fetches the profile. If SelectedValue is Nothing because the list
                 ' is empty, the service receives Nothing.
-                Dim dt As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
-                drmID = dt.RightID
+                Dim seedDetails As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
+                drmID = seedDetails.RightID
                 ' has_P starts at 0, so the first click always scans. After the user answers Yes
                 ' below, it stays -1 for the rest of the session and later clicks skip the scan.
                 If has_P <> -1 Then
@@ -196,21 +196,21 @@ Partial Public Class Form1
                         StatusBarPanel1.Text = "Encrypting " + FileNow
                         pBar1.PerformStep()
 
-                        mykeys.Seed = dt.Seed
-                        mykeys.KeyID = dt.KeyID
+                        mykeys.Seed = seedDetails.Seed
+                        mykeys.KeyID = seedDetails.KeyID
                         ' The content key is derived from the profile's seed and key ID. The
                         ' header checksum and ProtectFile below both take this same key.
                         str = mykeys.GenerateKey()
-                        myheader.KeyID = dt.KeyID
+                        myheader.KeyID = seedDetails.KeyID
                         ' The admin GUID is fetched from the service again for each file.
                         Dim GUID As String = caldelix.GetAdminGUID(frmLogin.adminID)
                         myheader.LicenseAcqURL = "http://www.drmservice.example/licensepreparing.aspx?sid=" & CourseSeed & "&aid=" & GUID
                         myheader.SetCheckSum(str)
-                        myheader.IndividualizedVersion = dt.Individualization
+                        myheader.IndividualizedVersion = seedDetails.Individualization
 
                         ' Sign is called after KeyID, the license URL, the checksum and the
                         ' version are set, so the signed header carries all of them.
-                        myheader.Sign(dt.PrivateKey)
+                        myheader.Sign(seedDetails.PrivateKey)
                         header = myheader.Header
                         myprotect.InputFile = ListView1.Items(i).SubItems(2).Text
                         myprotect.Key = str
@@ -325,13 +325,13 @@ Partial Public Class Form1
                         ' The profile name is the part of the file name before the first dot, so
                         ' "a.b.wmv" gives "a". Two files that share that part both get profiles
                         ' named "a".
-                        Dim objecttest As String = VideoName.Split(New Char() {"."c})(0)
+                        Dim profileName As String = VideoName.Split(New Char() {"."c})(0)
                         ' GenerateParam must run before AddSeed. It fills the fields that AddSeed
                         ' reads, so each file gets its own seed and key ID.
-                        GenerateParam(objecttest, objecttest)
+                        GenerateParam(profileName, profileName)
 
 
-                        CourseSeed = caldelix.AddSeed(seed, objecttest, KeyID, 14, PrivateKey, SignedPubKey, PublicKey, PublicKey7, Individualization, CreateDate, UpdateDate, "N/A", "N/A", frmLogin.adminID)
+                        CourseSeed = caldelix.AddSeed(seed, profileName, KeyID, 14, PrivateKey, SignedPubKey, PublicKey, PublicKey7, Individualization, CreateDate, UpdateDate, "N/A", "N/A", frmLogin.adminID)
                         ' Every ticked right is attached to the new seed. drmID only holds the
                         ' last one until it is replaced by the profile's RightID below.
                         For keyChk As Integer = 0 To SetRights.PublicChkRights.CheckedItems.Count - 1
@@ -341,17 +341,17 @@ Partial Public Class Form1
                             caldelix.SeedRightsAdd(CourseSeed, drmID, frmLogin.adminID)
 
                         Next
-                        Dim dt As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
-                        drmID = dt.RightID
+                        Dim seedDetails As DRM.SeedDetails = caldelix.GetSeedDetails(CourseSeed, frmLogin.adminID)
+                        drmID = seedDetails.RightID
                         FileNow = ListView1.Items(i).SubItems(0).Text
                         StatusBarPanel1.Text = "Current Encrypting: " & FileNow
                         pBar1.PerformStep()
 
 
-                        mykeys.Seed = dt.Seed
-                        mykeys.KeyID = dt.KeyID
+                        mykeys.Seed = seedDetails.Seed
+                        mykeys.KeyID = seedDetails.KeyID
                         str = mykeys.GenerateKey()
-                        myheader.KeyID = dt.KeyID
+                        myheader.KeyID = seedDetails.KeyID
                         ' The license URL depends on the row's check box and the admin settings. A
                         ' checked row points to a local page, an admin with a custom URL gets that
                         ' URL with drmid, and everyone else gets the service page with sid and
@@ -370,15 +370,15 @@ Partial Public Class Form1
                         End If
 
                         myheader.SetCheckSum(str)
-                        myheader.IndividualizedVersion = dt.Individualization
-                        myheader.Sign(dt.PrivateKey)
+                        myheader.IndividualizedVersion = seedDetails.Individualization
+                        myheader.Sign(seedDetails.PrivateKey)
                         header = myheader.Header
                         myprotect.InputFile = ListView1.Items(i).SubItems(2).Text
                         myprotect.Key = str
                         myprotect.Header = header
                         ' V1KeyID is set only on this path. The fixed-profile path leaves it
                         ' unset.
-                        myprotect.V1KeyID = dt.KeyID
+                        myprotect.V1KeyID = seedDetails.KeyID
                         Try
                             myprotect.ProtectFile(ListView1.Items(i).SubItems(3).Text)
                             ListView1.Items(i).SubItems(4).Text = "Successful!"
@@ -453,7 +453,7 @@ Partial Public Class Form1
     ''' ID. The individualization version is fixed at "2.2", and PublicKey7 takes the key ID's
     ''' value.
     ''' </summary>
-    Sub GenerateParam(ByVal DRMID As String, ByVal SeedName As String)
+    Sub GenerateParam(ByVal CourseID As String, ByVal SeedName As String)
         '生成加密参数
 
         Dim myheader As New WMRMOBJSLib.WMRMHeaderClass
@@ -465,7 +465,7 @@ Partial Public Class Form1
         SignedPubKey = "FileDRMNull"
         PublicKey7 = KeyID
         Individualization = "2.2"
-        Me.CourseID = DRMID
+        Me.CourseID = CourseID
         Me.SeedName = SeedName
         CreateDate = Date.Now
         UpdateDate = Date.Now
