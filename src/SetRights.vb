@@ -14,8 +14,6 @@ Public Class SetRights
     End Sub
 
     Private Sub SetRights_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Uid As Integer = CType(frmLogin.adminID, Integer)
-
         ' This must run before Caldelix is used.
         LinkAgain()
 
@@ -33,8 +31,7 @@ Public Class SetRights
                 ChkRights.SetItemChecked(i, PublicChkRights.GetItemChecked(i))
             Next
         Else
-            Dim ChoosenSeed As Integer = Form1.cbxCourse.SelectedValue
-            ChkRights.DataSource = Caldelix.GetRightsList(CType(Uid, String)).RightsList.DefaultView
+            ChkRights.DataSource = Caldelix.GetRightsList(frmLogin.adminID).RightsList.DefaultView
             ChkRights.DisplayMember = "rightsDescription"
             ChkRights.ValueMember = "rightsID"
         End If

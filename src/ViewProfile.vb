@@ -13,8 +13,6 @@ Public Class ViewProfile
     End Sub
 
     Private Sub ViewProfile_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Uid As Integer = CType(frmLogin.adminID, Integer)
-
         ' This must run before any Caldelix call, because the field is Nothing until then.
         LinkAgain()
 
@@ -24,11 +22,11 @@ Public Class ViewProfile
 
         txtSeedID.Text = ChoosenSeed
         ' Each of these three lines calls the service separately.
-        txtSeedName.Text = Caldelix.GetSeedDetails(ChoosenSeed, CType(Uid, String)).SeedName
-        txtSecurity.Text = Caldelix.GetSeedDetails(ChoosenSeed, CType(Uid, String)).Individualization
-        txtKeyID.Text = Caldelix.GetSeedDetails(ChoosenSeed, CType(Uid, String)).KeyID
+        txtSeedName.Text = Caldelix.GetSeedDetails(ChoosenSeed, frmLogin.adminID).SeedName
+        txtSecurity.Text = Caldelix.GetSeedDetails(ChoosenSeed, frmLogin.adminID).Individualization
+        txtKeyID.Text = Caldelix.GetSeedDetails(ChoosenSeed, frmLogin.adminID).KeyID
 
-        ListRights.DataSource = Caldelix.GetSeedRights(CType(frmLogin.adminID, Integer), ChoosenSeed).GetSeedRights.DefaultView
+        ListRights.DataSource = Caldelix.GetSeedRights(frmLogin.adminID, ChoosenSeed).GetSeedRights.DefaultView
         ListRights.DisplayMember = "RightsInfo"
         ListRights.ValueMember = "RightsID"
 
